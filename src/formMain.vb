@@ -76,7 +76,7 @@ Public Class formMain
                     lblSystemScore.Text = "-.-"
                     sender.BackColor = Color.Red
 
-                ElseIf sender.Text > "5.9" Or Replace(sender.Text, ".", ",") > 5.9 Then
+                ElseIf sender.Text > "5.9" Or Val(sender.Text) > 5.9 Then
 
                     AddLog("Kein Wert darf über 5.9 sein!")
                     btnSave.Enabled = False
@@ -85,15 +85,15 @@ Public Class formMain
 
                 Else
 
-                    btnSave.Enabled = True
                     sender.BackColor = Color.FromKnownColor(KnownColor.Window)
+                    btnSave.Enabled = Not Array.Exists({txtCpuScore, txtMemoryScore, txtGraphicsScore, txtGamingScore, txtDiskScore}, Function(box) box.BackColor = Color.Red)
 
                     Dim arr() As String = {txtCpuScore.Text, txtMemoryScore.Text, txtGraphicsScore.Text, txtGamingScore.Text, txtDiskScore.Text}
                     ' This sort is by text, which matches numeric order for values with one digit
                     ' before the point. For example, {"5.9","3.2","4.0"} sorts to "3.2" first,
                     ' which is the lowest sub-score.
                     Array.Sort(arr)
-                    lblSystemScore.Text = arr(0)
+                    lblSystemScore.Text = If(btnSave.Enabled, arr(0), "-.-")
 
                 End If
 
@@ -106,7 +106,7 @@ Public Class formMain
                     lblSystemScore.Text = "-.-"
                     sender.BackColor = Color.Red
 
-                ElseIf sender.Text > "7.9" Or Replace(sender.Text, ".", ",") > 7.9 Then
+                ElseIf sender.Text > "7.9" Or Val(sender.Text) > 7.9 Then
 
                     AddLog("Kein Wert darf über 7.9 sein!")
                     btnSave.Enabled = False
@@ -115,12 +115,12 @@ Public Class formMain
 
                 Else
 
-                    btnSave.Enabled = True
                     sender.BackColor = Color.FromKnownColor(KnownColor.Window)
+                    btnSave.Enabled = Not Array.Exists({txtCpuScore, txtMemoryScore, txtGraphicsScore, txtGamingScore, txtDiskScore}, Function(box) box.BackColor = Color.Red)
 
                     Dim arr() As String = {txtCpuScore.Text, txtMemoryScore.Text, txtGraphicsScore.Text, txtGamingScore.Text, txtDiskScore.Text}
                     Array.Sort(arr)
-                    lblSystemScore.Text = arr(0)
+                    lblSystemScore.Text = If(btnSave.Enabled, arr(0), "-.-")
 
                 End If
 
@@ -136,12 +136,12 @@ Public Class formMain
 
                 Else
 
-                    btnSave.Enabled = True
                     sender.BackColor = Color.FromKnownColor(KnownColor.Window)
+                    btnSave.Enabled = Not Array.Exists({txtCpuScore, txtMemoryScore, txtGraphicsScore, txtGamingScore, txtDiskScore}, Function(box) box.BackColor = Color.Red)
 
                     Dim arr() As String = {txtCpuScore.Text, txtMemoryScore.Text, txtGraphicsScore.Text, txtGamingScore.Text, txtDiskScore.Text}
                     Array.Sort(arr)
-                    lblSystemScore.Text = arr(0)
+                    lblSystemScore.Text = If(btnSave.Enabled, arr(0), "-.-")
 
                 End If
 

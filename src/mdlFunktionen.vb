@@ -133,7 +133,7 @@ Module mdlFunktionen
             ' For example, major 6 and minor 1 give "6.1".
             Dim OS_Final As String = OS_Major & "." & OS_Minor
 
-            If OS_Final < "6.0" Then
+            If New Version(OS_Final) < New Version(6, 0) Then
                 'App Beenden
                 AddLog("Ein zu altes Windows wurde erkannt!")
                 AddLog("Leistungsindex-Manipulator wird beendet!")
@@ -147,7 +147,7 @@ Module mdlFunktionen
                 OS_Ver = "6.1"
                 AddLog("Windows 7 wurde erkannt! (Werteraum: 1.0 bis 7.9)")
                 Get_XML_Folder()
-            ElseIf OS_Final > "6.1" Then
+            ElseIf New Version(OS_Final) > New Version(6, 1) Then
                 OS_Ver = "Future"
                 AddLog("Ein zu neues unbekanntes Windows wurde erkannt! (Werteraum: unbekannt)")
                 AddLog("Testweise wird versucht die Werte zu lesen!")

@@ -84,8 +84,26 @@ Public Class FormTests
             Assert.True(Form.btnSave.Enabled)
             Assert.Equal("1.0", Form.lblSystemScore.Text)
         Next
+        box.Text = "5.."
+        Assert.Equal(Color.FromKnownColor(KnownColor.Window), box.BackColor)
+
+        box.Text = ""
+        Form.txtDiskScore.Text = "2.0"
+        Assert.False(Form.btnSave.Enabled)
+        Assert.Equal("-.-", Form.lblSystemScore.Text)
         box.Text = highestGood
-        Assert.Equal("3.4", Form.lblSystemScore.Text)
+        Assert.Equal("2.0", Form.lblSystemScore.Text)
+        Assert.True(Form.btnSave.Enabled)
+    End Sub
+
+    <Theory>
+    <InlineData("6.0")>
+    <InlineData("6.1")>
+    Public Sub UpperBound_ReadsThePointInACultureWithAPoint(ByVal osVer As String)
+        Globalization.CultureInfo.CurrentCulture = New Globalization.CultureInfo("en-US")
+        OS_Ver = osVer
+        Form.txtGamingScore.Text = "5.5"
+        Assert.Equal(Color.FromKnownColor(KnownColor.Window), Form.txtGamingScore.BackColor)
         Assert.True(Form.btnSave.Enabled)
     End Sub
 
